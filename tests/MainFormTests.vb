@@ -124,8 +124,8 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub SaveRefusesInvalidValues()
+        WriteGameFiles(Ini, Cfg)
         For Each refused In {({"1.5", "1"}), ({"abc", "1"}), ({"0.8", (Environment.ProcessorCount + 1).ToString()})}
-            WriteGameFiles(Ini, Cfg)
             Using form = Open(Nothing)
                 Find(Of TextBox)(form, "tbVideoMemoryScale").Text = refused(0)
                 Find(Of TextBox)(form, "tbRendererWorkerCount").Text = refused(1)
