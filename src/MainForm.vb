@@ -15,7 +15,7 @@ Public Class MainForm
     Dim cfgFileData As String = ""
     Dim cfgFileDataNew As String = ""
     ''' <summary>
-    ''' vbNewLine is CR LF. Values are read and replaced only up to this exact sequence.
+    ''' vbNewLine is CR LF. Values are read and replaced up to the first CR or LF of their line.
     ''' </summary>
     Dim newLine As String = vbNewLine
     Dim rAllDrives As New List(Of String)
@@ -125,11 +125,14 @@ Public Class MainForm
     End Function
     Function ReturnScope(filedata As String, findstring1 As String, findstring2 As String)
         Dim rScope As String = ""
-        ' Returns the text between the first findstring1 and the next findstring2 after it. For
-        ' example, with "VideoMemoryScale = 0.85" followed by vbNewLine, it returns "0.85". Both
-        ' strings must be present, with findstring2 after findstring1; otherwise Substring or
-        ' IndexOf throws. So a setting on the last line with no trailing CR LF cannot be read.
-        rScope = filedata.Substring(filedata.IndexOf(findstring1) + findstring1.Length, filedata.IndexOf(findstring2, filedata.IndexOf(findstring1)) - (filedata.IndexOf(findstring1) + findstring1.Length))
+        ' Returns the text between the first findstring1 and the next character of findstring2
+        ' after it. For example, with "VideoMemoryScale = 0.85" followed by vbNewLine, it returns
+        ' "0.85". A setting on the last line with no line break runs to the end of the file, and a
+        ' missing findstring1 gives "".
+        If filedata.IndexOf(findstring1) < 0 Then Return rScope
+        Dim iEnd As Integer = filedata.IndexOfAny(findstring2.ToCharArray(), filedata.IndexOf(findstring1))
+        If iEnd < 0 Then iEnd = filedata.Length
+        rScope = filedata.Substring(filedata.IndexOf(findstring1) + findstring1.Length, iEnd - (filedata.IndexOf(findstring1) + findstring1.Length))
         Return rScope
     End Function
     Function RemoveQuotes(stringQuote As String)
@@ -145,9 +148,8 @@ Public Class MainForm
             FilePath2 = DirSearchFile(sDir, FileName2)
         End If
 
-        ' Neither file is read unless both were found. iniFileData and cfgFileData stay empty
-        ' otherwise.
-        If FilePath <> "" And FilePath2 <> "" Then
+        ' Each file is read only when it was found; the buffer of a missing one stays empty.
+        If FilePath <> "" Then
             OpenFile(FilePath, "ini")
 
             VideoMemoryScaleO.Store = ReturnScope(iniFileData, VideoMemoryScaleO.FindString, newLine)
@@ -157,7 +159,9 @@ Public Class MainForm
             tbRendererWorkerCount.Text = RendererWorkerCountO.Store
             ' Shows the same ProcessorCount used as the upper limit in btnSave_Click.
             lblThreadCount.Text = Environment.ProcessorCount
+        End If
 
+        If FilePath2 <> "" Then
             OpenFile(FilePath2, "cfg")
 
             setcl1315502002O.Store = ReturnScope(cfgFileData, setcl1315502002O.FindString, newLine)
@@ -169,7 +173,7 @@ Public Class MainForm
             set2010075995O.Store = RemoveQuotes(set2010075995O.Store)
 
             ' Any value other than the two known ones leaves both radio buttons unchecked. Saving
-            ' then writes an empty value after the key.
+            ' then leaves that value as it is.
             If setcl1315502002O.Store = "0.92 0.8" Then
                 rbDefaultPoly.Checked = True
             ElseIf setcl1315502002O.Store = "0.05 0.05" Then
@@ -210,10 +214,13 @@ Public Class MainForm
     Function SaveScope(ByRef filedata As String, ws As CodSetting, wstb As TextBox, findstring1 As String, findstring2 As String)
 
         ' Splices the file as prefix, then FindString plus the new value, then everything from the
-        ' line break on. Only the first occurrence of findstring1 is replaced, and the same
-        ' preconditions as ReturnScope apply.
+        ' line break on. Only the first occurrence of findstring1 is replaced, and its value ends
+        ' as in ReturnScope. A missing findstring1 is first added on a line of its own at the end.
+        If filedata.IndexOf(findstring1) < 0 Then filedata &= findstring2 & findstring1
         Dim sScope1 As String = filedata.Substring(0, filedata.IndexOf(findstring1))
-        Dim sScope2 As String = filedata.Substring(filedata.IndexOf(findstring2, filedata.IndexOf(findstring1)))
+        Dim iEnd As Integer = filedata.IndexOfAny(findstring2.ToCharArray(), filedata.IndexOf(findstring1))
+        If iEnd < 0 Then iEnd = filedata.Length
+        Dim sScope2 As String = filedata.Substring(iEnd)
         Dim newFind As String = ws.FindString & wstb.Text
         ' The result goes to the iniFileData field, which is what callers pass as filedata. The
         ' second SaveScope call in btnSave_Click therefore edits the text already changed by the
@@ -224,8 +231,11 @@ Public Class MainForm
     End Function
     Function SaveScopeConfig(ByRef filedata As String, ws As CodSetting, rb As String, findstring1 As String, findstring2 As String)
 
+        If filedata.IndexOf(findstring1) < 0 Then filedata &= findstring2 & findstring1
         Dim sScope1 As String = filedata.Substring(0, filedata.IndexOf(findstring1))
-        Dim sScope2 As String = filedata.Substring(filedata.IndexOf(findstring2, filedata.IndexOf(findstring1)))
+        Dim iEnd As Integer = filedata.IndexOfAny(findstring2.ToCharArray(), filedata.IndexOf(findstring1))
+        If iEnd < 0 Then iEnd = filedata.Length
+        Dim sScope2 As String = filedata.Substring(iEnd)
         Dim newFind As String = ws.FindString & rb
         ' Same splice as SaveScope, but the result lands in cfgFileData. The rb value is written
         ' as given, so callers must supply the surrounding quotes themselves.
@@ -358,9 +368,9 @@ Public Class MainForm
                 End If
             End If
             If (IsNumeric(RendererWorkerCountSaveS)) Then
-                ' Worker count must be between 1 and ProcessorCount. With 8 threads, 1 to 8 are
-                ' accepted. CInt rounds first, so "2.5" becomes 2 and passes.
-                If CInt(RendererWorkerCountSaveS) > 0 And CInt(RendererWorkerCountSaveS) <= Environment.ProcessorCount Then
+                ' Worker count must be a whole number between 1 and ProcessorCount. With 8 threads, 1
+                ' to 8 are accepted. CInt rounds, so "2.5" becomes 2 and differs from CDbl's 2.5.
+                If CInt(RendererWorkerCountSaveS) > 0 And CInt(RendererWorkerCountSaveS) <= Environment.ProcessorCount And CInt(RendererWorkerCountSaveS) = CDbl(RendererWorkerCountSaveS) Then
                     RendererWorkerCountSaveB = True
                 End If
             End If
@@ -402,8 +412,9 @@ Public Class MainForm
                 TFSave = """TEXTURE_FILTER_NEAREST"""
             End If
 
-            SaveScopeConfig(cfgFileData, setcl1315502002O, LoDSave, setcl1315502002O.FindString, newLine)
-            SaveScopeConfig(cfgFileData, set2010075995O, TFSave, set2010075995O.FindString, newLine)
+            ' A setting whose buttons are both unchecked keeps the value in the file.
+            If LoDSave <> "" Then SaveScopeConfig(cfgFileData, setcl1315502002O, LoDSave, setcl1315502002O.FindString, newLine)
+            If TFSave <> "" Then SaveScopeConfig(cfgFileData, set2010075995O, TFSave, set2010075995O.FindString, newLine)
 
             Dim myStreamWriter As New System.IO.StreamWriter(FilePath2)
             myStreamWriter.Write(cfgFileData)

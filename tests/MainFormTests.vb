@@ -8,10 +8,14 @@ Public Class MainFormTests
     Private Const Ini As String = "[Options]" & vbCrLf & "VideoMemoryScale = 0.75" & vbCrLf & "RendererWorkerCount = 2" & vbCrLf & "Fov = 80" & vbCrLf
     Private Const Cfg As String = "// config" & vbCrLf & "setcl -1315502002 ""0.05 0.05""" & vbCrLf & "setcl -2010075995 ""TEXTURE_FILTER_ANISO16X""" & vbCrLf & "seta x 1" & vbCrLf
 
+    ''' <summary>
+    ''' Writes the game's two files anew, leaving out one given as Nothing.
+    ''' </summary>
     Private Sub WriteGameFiles(iniText As String, cfgText As String)
+        If Directory.Exists(Players) Then Directory.Delete(Players, True)
         Directory.CreateDirectory(Players)
-        File.WriteAllText(Path.Combine(Players, "adv_options.ini"), iniText)
-        File.WriteAllText(Path.Combine(Players, "config.cfg"), cfgText)
+        If iniText IsNot Nothing Then File.WriteAllText(Path.Combine(Players, "adv_options.ini"), iniText)
+        If cfgText IsNot Nothing Then File.WriteAllText(Path.Combine(Players, "config.cfg"), cfgText)
     End Sub
 
     ''' <summary>
@@ -48,40 +52,51 @@ Public Class MainFormTests
 
     <Fact>
     Public Sub StartShowsTheValuesRead()
-        WriteGameFiles(Ini, Cfg)
-        Dim said As List(Of String) = Nothing
-        Using form = Open(said)
-            Assert.Empty(said)
-            Assert.Equal("0.75", Find(Of TextBox)(form, "tbVideoMemoryScale").Text)
-            Assert.Equal("2", Find(Of TextBox)(form, "tbRendererWorkerCount").Text)
-            Assert.Equal(Environment.ProcessorCount.ToString(), Find(Of Label)(form, "lblThreadCount").Text)
-            Assert.True(Find(Of RadioButton)(form, "rbLowPoly").Checked)
-            Assert.False(Find(Of RadioButton)(form, "rbDefaultPoly").Checked)
-            Assert.True(Find(Of RadioButton)(form, "rbDefaultTF").Checked)
-            Assert.False(Find(Of RadioButton)(form, "rbNearestTF").Checked)
-        End Using
+        ' The second pair has LF line ends and a setting on each last line, with no line break.
+        For Each files In {({Ini, Cfg}), ({"[Options]" & vbLf & "VideoMemoryScale = 0.75" & vbLf & "RendererWorkerCount = 2", Cfg.Replace(vbCrLf, vbLf).Replace(vbLf & "seta x 1" & vbLf, "")})}
+            WriteGameFiles(files(0), files(1))
+            Dim said As List(Of String) = Nothing
+            Using form = Open(said)
+                Assert.Empty(said)
+                Assert.Equal("0.75", Find(Of TextBox)(form, "tbVideoMemoryScale").Text)
+                Assert.Equal("2", Find(Of TextBox)(form, "tbRendererWorkerCount").Text)
+                Assert.Equal(Environment.ProcessorCount.ToString(), Find(Of Label)(form, "lblThreadCount").Text)
+                Assert.True(Find(Of RadioButton)(form, "rbLowPoly").Checked)
+                Assert.False(Find(Of RadioButton)(form, "rbDefaultPoly").Checked)
+                Assert.True(Find(Of RadioButton)(form, "rbDefaultTF").Checked)
+                Assert.False(Find(Of RadioButton)(form, "rbNearestTF").Checked)
+            End Using
+        Next
     End Sub
 
     <Fact>
     Public Sub SaveWritesTheIni()
-        WriteGameFiles(Ini, Cfg)
-        Using form = Open(Nothing)
-            Find(Of TextBox)(form, "tbVideoMemoryScale").Text = "0.8"
-            Find(Of TextBox)(form, "tbRendererWorkerCount").Text = "1"
-            Assert.Equal({"adv_options,ini settings saved."}, Click(form, "btnSave"))
-        End Using
-        Assert.Equal(Ini.Replace("= 0.75", "= 0.8").Replace("= 2", "= 1"), File.ReadAllText(Path.Combine(Players, "adv_options.ini")))
+        ' The second ini comes without the cfg, with LF line ends and no RendererWorkerCount.
+        Const LfIni As String = "[Options]" & vbLf & "VideoMemoryScale = 0.75" & vbLf & "Fov = 80" & vbLf
+        For Each files In {({Ini, Cfg, Ini.Replace("= 0.75", "= 0.8").Replace("= 2", "= 1")}), ({LfIni, Nothing, LfIni.Replace("= 0.75", "= 0.8") & vbCrLf & "RendererWorkerCount = 1"})}
+            WriteGameFiles(files(0), files(1))
+            Using form = Open(Nothing)
+                Find(Of TextBox)(form, "tbVideoMemoryScale").Text = "0.8"
+                Find(Of TextBox)(form, "tbRendererWorkerCount").Text = "1"
+                Assert.Equal({"adv_options,ini settings saved."}, Click(form, "btnSave"))
+            End Using
+            Assert.Equal(files(2), File.ReadAllText(Path.Combine(Players, "adv_options.ini")))
+        Next
     End Sub
 
     <Fact>
     Public Sub SaveCfgWritesTheCfg()
-        WriteGameFiles(Ini, Cfg)
-        Using form = Open(Nothing)
-            Find(Of RadioButton)(form, "rbDefaultPoly").Checked = True
-            Find(Of RadioButton)(form, "rbNearestTF").Checked = True
-            Assert.Equal({"config.cfg settings saved."}, Click(form, "btnSaveCfg"))
-        End Using
-        Assert.Equal(Cfg.Replace("0.05 0.05", "0.92 0.8").Replace("ANISO16X", "NEAREST"), File.ReadAllText(Path.Combine(Players, "config.cfg")))
+        ' The second cfg comes without the ini, with LF line ends and no texture filter setting.
+        Const LfCfg As String = "// config" & vbLf & "setcl -1315502002 ""0.05 0.05""" & vbLf & "seta x 1" & vbLf
+        For Each files In {({Cfg, Ini, Cfg.Replace("0.05 0.05", "0.92 0.8").Replace("ANISO16X", "NEAREST")}), ({LfCfg, Nothing, LfCfg.Replace("0.05 0.05", "0.92 0.8") & vbCrLf & "setcl -2010075995 ""TEXTURE_FILTER_NEAREST"""})}
+            WriteGameFiles(files(1), files(0))
+            Using form = Open(Nothing)
+                Find(Of RadioButton)(form, "rbDefaultPoly").Checked = True
+                Find(Of RadioButton)(form, "rbNearestTF").Checked = True
+                Assert.Equal({"config.cfg settings saved."}, Click(form, "btnSaveCfg"))
+            End Using
+            Assert.Equal(files(2), File.ReadAllText(Path.Combine(Players, "config.cfg")))
+        Next
     End Sub
 
     <Fact>
@@ -136,7 +151,7 @@ Public Class MainFormTests
     End Sub
 
     <Fact>
-    Public Sub UnknownLoDChecksNoLoDButton()
+    Public Sub UnknownLoDChecksNoLoDButtonAndSaveKeepsIt()
         WriteGameFiles(Ini, Cfg.Replace("0.05 0.05", "0.5 0.5"))
         Dim said As List(Of String) = Nothing
         Using form = Open(said)
@@ -144,7 +159,9 @@ Public Class MainFormTests
             Assert.False(Find(Of RadioButton)(form, "rbLowPoly").Checked)
             Assert.False(Find(Of RadioButton)(form, "rbDefaultPoly").Checked)
             Assert.True(Find(Of RadioButton)(form, "rbDefaultTF").Checked)
+            Click(form, "btnSaveCfg")
         End Using
+        Assert.Equal(Cfg.Replace("0.05 0.05", "0.5 0.5"), File.ReadAllText(Path.Combine(Players, "config.cfg")))
     End Sub
 
     <Fact>
