@@ -214,13 +214,12 @@ Public Class MainForm
     Function SaveScope(ByRef filedata As String, ws As CodSetting, wstb As TextBox, findstring1 As String, findstring2 As String)
 
         ' Splices the file as prefix, then FindString plus the new value, then everything from the
-        ' line break on. Only the first occurrence of findstring1 is replaced, and its value ends
-        ' as in ReturnScope. A missing findstring1 is first added on a line of its own at the end.
+        ' line break on. Only the first occurrence of findstring1 is replaced, and the old value is
+        ' the one ReturnScope reads. A missing findstring1 is first added on a line of its own at
+        ' the end.
         If filedata.IndexOf(findstring1) < 0 Then filedata &= findstring2 & findstring1
         Dim sScope1 As String = filedata.Substring(0, filedata.IndexOf(findstring1))
-        Dim iEnd As Integer = filedata.IndexOfAny(findstring2.ToCharArray(), filedata.IndexOf(findstring1))
-        If iEnd < 0 Then iEnd = filedata.Length
-        Dim sScope2 As String = filedata.Substring(iEnd)
+        Dim sScope2 As String = filedata.Substring(filedata.IndexOf(findstring1) + findstring1.Length + ReturnScope(filedata, findstring1, findstring2).Length)
         Dim newFind As String = ws.FindString & wstb.Text
         ' The result goes to the iniFileData field, which is what callers pass as filedata. The
         ' second SaveScope call in btnSave_Click therefore edits the text already changed by the
@@ -233,9 +232,7 @@ Public Class MainForm
 
         If filedata.IndexOf(findstring1) < 0 Then filedata &= findstring2 & findstring1
         Dim sScope1 As String = filedata.Substring(0, filedata.IndexOf(findstring1))
-        Dim iEnd As Integer = filedata.IndexOfAny(findstring2.ToCharArray(), filedata.IndexOf(findstring1))
-        If iEnd < 0 Then iEnd = filedata.Length
-        Dim sScope2 As String = filedata.Substring(iEnd)
+        Dim sScope2 As String = filedata.Substring(filedata.IndexOf(findstring1) + findstring1.Length + ReturnScope(filedata, findstring1, findstring2).Length)
         Dim newFind As String = ws.FindString & rb
         ' Same splice as SaveScope, but the result lands in cfgFileData. The rb value is written
         ' as given, so callers must supply the surrounding quotes themselves.
