@@ -52,7 +52,7 @@ Public Class MainForm
     ''' The trailing space in FindString matters: the value starts right after it.
     ''' </summary>
     Dim setcl1315502002O As New CodSetting("setcl -1315502002 ", "0.92 0.8", "", "", "0.05 0.05", New List(Of String), New Dictionary(Of String, String))
-    Dim set2010075995O As New CodSetting("setcl -2010075995 ", "TEXTURE_FILTER_ANISO16X", "", "", "TEXTURE_FILTER_NEAREST", New List(Of String), New Dictionary(Of String, String))
+    Dim setcl2010075995O As New CodSetting("setcl -2010075995 ", "TEXTURE_FILTER_ANISO16X", "", "", "TEXTURE_FILTER_NEAREST", New List(Of String), New Dictionary(Of String, String))
 
     Function DirSearchFile(sDir As String, FileName As String)
         Dim files As String = ""
@@ -165,12 +165,12 @@ Public Class MainForm
             OpenFile(FilePath2, "cfg")
 
             setcl1315502002O.Store = ReturnScope(cfgFileData, setcl1315502002O.FindString, newLine)
-            set2010075995O.Store = ReturnScope(cfgFileData, set2010075995O.FindString, newLine)
+            setcl2010075995O.Store = ReturnScope(cfgFileData, setcl2010075995O.FindString, newLine)
 
             ' The cfg stores these values in quotes, as in "0.92 0.8". They are compared without
             ' quotes here, and btnSaveCfg_Click adds the quotes back.
             setcl1315502002O.Store = RemoveQuotes(setcl1315502002O.Store)
-            set2010075995O.Store = RemoveQuotes(set2010075995O.Store)
+            setcl2010075995O.Store = RemoveQuotes(setcl2010075995O.Store)
 
             ' Any value other than the two known ones leaves both radio buttons unchecked. Saving
             ' then leaves that value as it is.
@@ -182,9 +182,9 @@ Public Class MainForm
                 MessageBox.Show("Unknown setting for Level of Detail (LoD)!")
             End If
 
-            If set2010075995O.Store = "TEXTURE_FILTER_ANISO16X" Then
+            If setcl2010075995O.Store = "TEXTURE_FILTER_ANISO16X" Then
                 rbDefaultTF.Checked = True
-            ElseIf set2010075995O.Store = "TEXTURE_FILTER_NEAREST" Then
+            ElseIf setcl2010075995O.Store = "TEXTURE_FILTER_NEAREST" Then
                 rbNearestTF.Checked = True
             Else
                 MessageBox.Show("Unknown Setting for Texture Filtering!")
@@ -411,7 +411,7 @@ Public Class MainForm
 
             ' A setting whose buttons are both unchecked keeps the value in the file.
             If LoDSave <> "" Then SaveScopeConfig(cfgFileData, setcl1315502002O, LoDSave, setcl1315502002O.FindString, newLine)
-            If TFSave <> "" Then SaveScopeConfig(cfgFileData, set2010075995O, TFSave, set2010075995O.FindString, newLine)
+            If TFSave <> "" Then SaveScopeConfig(cfgFileData, setcl2010075995O, TFSave, setcl2010075995O.FindString, newLine)
 
             Dim myStreamWriter As New System.IO.StreamWriter(FilePath2)
             myStreamWriter.Write(cfgFileData)
