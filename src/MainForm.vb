@@ -71,17 +71,17 @@ Public Class MainForm
 
         Dim di As New System.IO.DirectoryInfo(vFolder)
         Dim allFiles = di.GetFiles
-        Dim sizeList = New System.Collections.ArrayList
+        Dim nameList = New System.Collections.ArrayList
         Try
             Dim files = From nm In System.IO.Directory.GetFiles(vFolder, vMask, vSearchOption) _
            Select System.IO.Path.GetFileName(nm)
             For Each nm As String In files
-                sizeList.Add(nm)
+                nameList.Add(nm)
             Next
         Catch ex As Exception
             Stop
         End Try
-        Return sizeList
+        Return nameList
     End Function
     Function OpenFile(FilePath As String, fileString As String)
 
@@ -114,14 +114,12 @@ Public Class MainForm
         Return fileExists
     End Function
     Function removereadonly(FilePath As String)
-        Dim fileAttributes = My.Computer.FileSystem.GetFileInfo(FilePath)
-        fileAttributes.IsReadOnly = False
-        fileAttributes.Attributes = fileAttributes.Attributes
+        Dim fileInfo = My.Computer.FileSystem.GetFileInfo(FilePath)
+        fileInfo.IsReadOnly = False
     End Function
     Function addreadonly(FilePath As String)
-        Dim fileAttributes = My.Computer.FileSystem.GetFileInfo(FilePath)
-        fileAttributes.IsReadOnly = True
-        fileAttributes.Attributes = fileAttributes.Attributes
+        Dim fileInfo = My.Computer.FileSystem.GetFileInfo(FilePath)
+        fileInfo.IsReadOnly = True
     End Function
     Function ReturnScope(filedata As String, findstring1 As String, findstring2 As String)
         Dim rScope As String = ""
@@ -228,13 +226,13 @@ Public Class MainForm
         iniFileData = iniFileDataNew
 
     End Function
-    Function SaveScopeConfig(ByRef filedata As String, ws As CodSetting, rb As String, findstring1 As String, findstring2 As String)
+    Function SaveScopeConfig(ByRef filedata As String, ws As CodSetting, rbValue As String, findstring1 As String, findstring2 As String)
 
         If filedata.IndexOf(findstring1) < 0 Then filedata &= findstring2 & findstring1
         Dim sScope1 As String = filedata.Substring(0, filedata.IndexOf(findstring1))
         Dim sScope2 As String = filedata.Substring(filedata.IndexOf(findstring1) + findstring1.Length + ReturnScope(filedata, findstring1, findstring2).Length)
-        Dim newFind As String = ws.FindString & rb
-        ' Same splice as SaveScope, but the result lands in cfgFileData. The rb value is written
+        Dim newFind As String = ws.FindString & rbValue
+        ' Same splice as SaveScope, but the result lands in cfgFileData. rbValue is written
         ' as given, so callers must supply the surrounding quotes themselves.
         cfgFileDataNew = sScope1 + newFind + sScope2
         cfgFileData = cfgFileDataNew
