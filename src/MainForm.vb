@@ -11,9 +11,7 @@ Public Class MainForm
     Dim FilePath As String = ""
     Dim FilePath2 As String = ""
     Dim iniFileData As String = ""
-    Dim iniFileDataNew As String = ""
     Dim cfgFileData As String = ""
-    Dim cfgFileDataNew As String = ""
     ''' <summary>
     ''' vbNewLine is CR LF. Values are read and replaced up to the first CR or LF of their line.
     ''' </summary>
@@ -102,16 +100,8 @@ Public Class MainForm
 
     End Function
     Function CheckFileExists(FilePath As String)
-        Dim fileSearch As String = ""
-        Dim fileExists As Boolean = False
         ' Dir returns "" when nothing matches the path.
-        fileSearch = Dir(FilePath)
-        If fileSearch = "" Then
-            fileExists = False
-        Else
-            fileExists = True
-        End If
-        Return fileExists
+        Return Dir(FilePath) <> ""
     End Function
     Function removereadonly(FilePath As String)
         Dim fileInfo = My.Computer.FileSystem.GetFileInfo(FilePath)
@@ -122,21 +112,17 @@ Public Class MainForm
         fileInfo.IsReadOnly = True
     End Function
     Function ReturnScope(filedata As String, findstring1 As String, findstring2 As String)
-        Dim rScope As String = ""
         ' Returns the text between the first findstring1 and the next character of findstring2
         ' after it. For example, with "VideoMemoryScale = 0.85" followed by vbNewLine, it returns
         ' "0.85". A setting on the last line with no line break runs to the end of the file, and a
         ' missing findstring1 gives "".
-        If filedata.IndexOf(findstring1) < 0 Then Return rScope
+        If filedata.IndexOf(findstring1) < 0 Then Return ""
         Dim iEnd As Integer = filedata.IndexOfAny(findstring2.ToCharArray(), filedata.IndexOf(findstring1))
         If iEnd < 0 Then iEnd = filedata.Length
-        rScope = filedata.Substring(filedata.IndexOf(findstring1) + findstring1.Length, iEnd - (filedata.IndexOf(findstring1) + findstring1.Length))
-        Return rScope
+        Return filedata.Substring(filedata.IndexOf(findstring1) + findstring1.Length, iEnd - (filedata.IndexOf(findstring1) + findstring1.Length))
     End Function
     Function RemoveQuotes(stringQuote As String)
-        Dim stringNoQuote As String
-        stringNoQuote = stringQuote.Replace("""", "")
-        Return stringNoQuote
+        Return stringQuote.Replace("""", "")
     End Function
     Private Sub MainForm_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -222,8 +208,7 @@ Public Class MainForm
         ' The result goes to the iniFileData field, which is what callers pass as filedata. The
         ' second SaveScope call in btnSave_Click therefore edits the text already changed by the
         ' first.
-        iniFileDataNew = sScope1 + newFind + sScope2
-        iniFileData = iniFileDataNew
+        iniFileData = sScope1 + newFind + sScope2
 
     End Function
     Function SaveScopeConfig(ByRef filedata As String, ws As CodSetting, rbValue As String, findstring1 As String, findstring2 As String)
@@ -234,16 +219,14 @@ Public Class MainForm
         Dim newFind As String = ws.FindString & rbValue
         ' Same splice as SaveScope, but the result lands in cfgFileData. rbValue is written
         ' as given, so callers must supply the surrounding quotes themselves.
-        cfgFileDataNew = sScope1 + newFind + sScope2
-        cfgFileData = cfgFileDataNew
+        cfgFileData = sScope1 + newFind + sScope2
 
     End Function
     Private Sub btnFSOEnable_Click(sender As Object, e As EventArgs) Handles btnFSOEnable.Click
 
-        Dim CoDWarzoneLauncherEXEPath As String = ""
         ' First looks only at the top level of the default install folder. The all-drive scan runs
         ' only when that search finds nothing.
-        CoDWarzoneLauncherEXEPath = DirSearchFile(CodWsDir, CodWFileName)
+        Dim CoDWarzoneLauncherEXEPath As String = DirSearchFile(CodWsDir, CodWFileName)
 
         Dim sPathAllDrives As New List(Of List(Of String))
         Dim bSuccess As Boolean = False
@@ -283,8 +266,7 @@ Public Class MainForm
 
     Private Sub btnFSODisable_Click(sender As Object, e As EventArgs) Handles btnFSODisable.Click
 
-        Dim CoDWarzoneLauncherEXEPath As String = ""
-        CoDWarzoneLauncherEXEPath = DirSearchFile(CodWsDir, CodWFileName)
+        Dim CoDWarzoneLauncherEXEPath As String = DirSearchFile(CodWsDir, CodWFileName)
 
         Dim sPathAllDrives As New List(Of List(Of String))
         Dim bSuccess As Boolean = False
